@@ -79,7 +79,7 @@ NoRegFile:
     End Sub
 
     Private Sub UpdateInfo()
-
+        lblInfo.Text = "Calculating"
     End Sub
 
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
