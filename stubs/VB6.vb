@@ -1,7 +1,6 @@
 ' Stand-in for the DriveListBox and DirListBox of the VB6 compatibility library
 ' (Microsoft.VisualBasic.Compatibility), which is not to be had on this machine.
 ' Only the members that Get Folder Size calls, written from its use of them.
-Imports System.Collections.Generic
 Imports System.IO
 Imports System.Windows.Forms
 
