@@ -50,7 +50,7 @@ NoRegFile:
 
             ' Return all files in the folder and subfolders
             If includeSubFolders Then
-                files = folderInfo.GetFiles("*", System.IO.SearchOption.AllDirectories)
+                files = GetAllFiles(folderInfo)
             Else
                 files = folderInfo.GetFiles("*", System.IO.SearchOption.TopDirectoryOnly)
             End If
@@ -67,6 +67,18 @@ NoRegFile:
             MsgBox("Error: " & ex.Message)
             Return -1
         End Try
+    End Function
+
+    ' All files in the folder and its subfolders, less those in subfolders that may not be read.
+    Private Function GetAllFiles(ByVal folder As DirectoryInfo) As FileInfo()
+        Dim allFiles As New List(Of FileInfo)(folder.GetFiles())
+        For Each subFolder As DirectoryInfo In folder.GetDirectories()
+            Try
+                allFiles.AddRange(GetAllFiles(subFolder))
+            Catch ex As UnauthorizedAccessException
+            End Try
+        Next
+        Return allFiles.ToArray()
     End Function
 
     Private Sub DriveListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DriveListBox1.SelectedIndexChanged

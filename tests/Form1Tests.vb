@@ -25,6 +25,11 @@ Public Class Form1Tests
         WriteBytes(Path.Combine(root, "sub", "deeper", "b.bin"), 20)
         Assert.Equal(127L, form.GetFolderSize(root, True))
         Assert.Equal(7L, form.GetFolderSize(root, False))
+        WriteBytes(Path.Combine(root, "sub", "locked", "c.bin"), 1000)
+        Dim size As Long
+        Dim texts As List(Of String) = ClosingMessageBoxes(Sub() WithoutAccessTo(Path.Combine(root, "sub", "locked"), Sub() size = form.GetFolderSize(root, True)))
+        Assert.Equal(127L, size)
+        Assert.Empty(texts)
     End Sub
 
     <Fact>

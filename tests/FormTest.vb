@@ -49,6 +49,20 @@ Friend Module FormTest
         IO.File.WriteAllBytes(file, New Byte(count - 1) {})
     End Sub
 
+    Declare Function chmod Lib "libc" (ByVal path As String, ByVal mode As Integer) As Integer
+    Declare Function setfsuid Lib "libc" (ByVal uid As Integer) As Integer
+
+    ' Runs action as a user who may not read folder, also when the tests run as root.
+    Sub WithoutAccessTo(ByVal folder As String, ByVal action As Action)
+        chmod(folder, 0)
+        Dim uid As Integer = setfsuid(65534)
+        Try
+            action()
+        Finally
+            setfsuid(uid)
+        End Try
+    End Sub
+
     ' Starts the built program under Mono from folder.
     Function StartProgram(ByVal folder As String) As Process
         Return Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(folder, "GetFolderSize.exe") & """") With {.UseShellExecute = False})
