@@ -128,12 +128,10 @@ NoRegFile:
         UpdateInfo()
         DataGridView1.Rows.Clear()
         cmdGetSizes.Enabled = False
-        t = DirListBox1.DirListCount
         On Error Resume Next
         For i = 0 To DirListBox1.DirListCount - 1
             s = DirListBox1.DirList(i)
-            s = GetFolderSize(s, True)
-            t = s
+            t = GetFolderSize(s, True)
             DataGridView1.Rows.Add(DirListBox1.DirList(i), t)
             If bulEvaluation = True Then
                 MsgBox("Sorry the Evaluation Version will only go 5 folders deep.  Buy the registered version to unlock all limitations.", , "Evaluation Version Limitation")
