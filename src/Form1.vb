@@ -82,7 +82,7 @@ NoRegFile:
     End Function
 
     Private Sub DriveListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DriveListBox1.SelectedIndexChanged
-        DirListBox1.Path() = DriveListBox1.Drive
+        DirListBox1.Path = DriveListBox1.Drive
     End Sub
 
     Private Sub cmdGetSizes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGetSizes.Click
@@ -105,7 +105,7 @@ NoRegFile:
         DirListBox1.Height = intHeight - DirListBox1.Top - 50
     End Sub
 
-    Private Sub mnuExit_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
+    Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         End
     End Sub
 
